@@ -27,4 +27,13 @@ Public Class DiagramWorkspace
         Me.EndUpdate()
     End Sub
 
+    ''' <summary>A double-click on a pump opens its four quadrant data.</summary>
+    Private Sub DiagramWorkspace_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles Me.DoubleClick
+        Dim JIndex As Integer = Me.SelectedIndex + 1
+        If JIndex < 1 OrElse JIndex > MaxJctIndex OrElse JctObj(JIndex).JctType <> 8 Then Exit Sub
+        Using PumpForm As New FourQuadDataEntry_Form(JctObj(JIndex))
+            PumpForm.ShowDialog(Me.FindForm)
+        End Using
+    End Sub
+
 End Class

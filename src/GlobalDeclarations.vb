@@ -33,6 +33,22 @@ Module GlobalDeclarations
     Friend elDemoTransactionIDCurrent As Integer
     Friend elDemoTransactionIDCurrentDescription As String = ""
 
+    Friend Enum pumpsumOutputEnum
+        H_OP_Flow
+        H_OP_MassFlow
+    End Enum
+
+    Friend Enum FlowTypeEnum
+        TYPE_VOLFLOW
+        TYPE_MASSFLOW
+        TYPE_VELOCITY
+    End Enum
+
+    Friend Enum PressureTypeEnum
+        TYPE_PRESSURE
+        TYPE_HEAD
+    End Enum
+
 End Module
 
 Friend Class PipeData
@@ -48,6 +64,21 @@ Friend Class JunctionCommon
     Friend JctType As Integer
     Friend JctName As String = ""
     Friend NumberOfPipes As Integer
+    Friend JPump As New PumpData
+
+    ''' <summary>The first pipe that ends at this junction, 0 if none.</summary>
+    Friend Function GetUpstreamPipeIndex() As Integer
+        For PIndex As Integer = 1 To MaxPipeIndex
+            If PipeObj(PIndex) IsNot Nothing AndAlso PipeObj(PIndex).DnJct = JctIndex Then Return PIndex
+        Next
+        Return 0
+    End Function
+
+    Friend Function Clone() As JunctionCommon
+        Dim Copy As JunctionCommon = CType(Me.MemberwiseClone, JunctionCommon)
+        Copy.JPump = JPump.Clone
+        Return Copy
+    End Function
 End Class
 
 Friend Class FluidData

@@ -23,6 +23,7 @@ Module ModelFile
         Dim Pipes As New Dictionary(Of Integer, PipeData)
         Dim Jcts As New List(Of JunctionCommon)
         Dim Scenarios As New List(Of ScenarioData)
+        Dim Pumps As New List(Of String())
 
         Call ClearModel()
         For Each Line As String In System.IO.File.ReadAllLines(ProjectPathName)
@@ -36,6 +37,8 @@ Module ModelFile
                     Scenarios.Add(New ScenarioData With {.Name = F(0), .FullPath = F(1), .UsesAutomatedSizing = (F(2) = "1")})
                 Case "JUNCTION"
                     Jcts.Add(New JunctionCommon With {.JctIndex = CInt(F(0)), .JctType = CInt(F(1)), .JctName = F(2)})
+                Case "PUMP"
+                    Pumps.Add(F)
                 Case "PIPE"
                     Pipes.Add(CInt(F(0)), New PipeData With {.UpJct = CInt(F(1)), .DnJct = CInt(F(2)), .Wavespeed = Val(F(3)), .WavespeedUnits = F(4), .WavespeedSource = CInt(F(5))})
             End Select
@@ -64,6 +67,9 @@ Module ModelFile
             PipeObj(Pipe.Key) = Pipe.Value
             JctObj(Pipe.Value.UpJct).NumberOfPipes += 1
             JctObj(Pipe.Value.DnJct).NumberOfPipes += 1
+        Next
+        For Each F As String() In Pumps
+            JctObj(CInt(F(0))).JPump = ReadPumpRecord(F)
         Next
         If Scenarios.Count > 0 Then ScenarioMgr.Scenario = Scenarios
 

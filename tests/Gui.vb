@@ -20,14 +20,15 @@ Friend Module Gui
     End Sub
 
     ''' <summary>
-    ''' Runs Act. The first modal window that opens meanwhile is handed to Handle, then closed. Returns that window's caption, message and control texts.
+    ''' Runs Act. The first new modal window that opens meanwhile is handed to Handle, then closed. Returns that window's caption, message and control texts.
     ''' </summary>
     Friend Function WhileDialog(ByVal Act As Action, Optional ByVal Handle As Action(Of Form) = Nothing) As String
         Dim Seen As String = Nothing
         Dim Failure As Exception = Nothing
+        Dim Before As Form() = Application.OpenForms.Cast(Of Form).ToArray
         Dim Closer As New Timer With {.Interval = 50}
         AddHandler Closer.Tick, Sub()
-                                    Dim Dlg As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Modal AndAlso F.Visible)
+                                    Dim Dlg As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Modal AndAlso F.Visible AndAlso Not Before.Contains(F))
                                     If Dlg Is Nothing Then Exit Sub
                                     Closer.Stop()
                                     Try
@@ -52,6 +53,11 @@ Friend Module Gui
     Friend Function Texts(ByVal C As Control) As String
         Return C.Text & vbLf & String.Join(vbLf, C.Controls.Cast(Of Control).Select(Function(X) Texts(X)))
     End Function
+
+    ''' <summary>Raises a control's event through its On... method, as a user's action does.</summary>
+    Friend Sub Raise(ByVal C As Control, ByVal OnEvent As String, Optional ByVal e As EventArgs = Nothing)
+        C.GetType.GetMethod(OnEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {If(e, EventArgs.Empty).GetType}, Nothing).Invoke(C, {If(e, EventArgs.Empty)})
+    End Sub
 
     ''' <summary>Writes a model file into the temp folder and returns its path.</summary>
     Friend Function ModelFile(ByVal Name As String, ByVal ParamArray Lines() As String) As String

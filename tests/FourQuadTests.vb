@@ -1,0 +1,168 @@
+Public Class FourQuadTests
+
+    ''' <summary>Starts the program, double-clicks the showcase pump and hands its form to Handle.</summary>
+    Private Shared Sub WithPumpForm(ByVal Handle As Action(Of FourQuadDataEntry_Form))
+        StartProgram()
+        Dim Workspace As DiagramWorkspace = CodeBase.My.MyProject.Forms.FORMWorkspace.DiagramWS
+        Workspace.SelectedIndex = 1
+        WhileDialog(Sub() Raise(Workspace, "OnDoubleClick"), Sub(F) Handle(CType(F, FourQuadDataEntry_Form)))
+    End Sub
+
+    ''' <summary>The value of a graph's series at X.</summary>
+    Private Shared Function At(ByVal Graph As QuickGraph, ByVal Name As String, ByVal X As Double) As Double
+        Return Graph.Series.First(Function(S) S.Name = Name).Points.First(Function(P) Math.Abs(P.Argument - X) < 0.000001).Value
+    End Function
+
+    <Fact>
+    Public Sub ShowcasePumpIsRead()
+        StartProgram()
+        With JctObj(2).JPump
+            Assert.Equal(1780, .RatedSpeed)
+            Assert.Equal(7, .Curve.Count)
+            Assert.Equal({1000, 150, 80, 47.35}, .BEP())
+            Assert.Equal(1, .FourQuadDataSet)
+            Assert.Equal(PumpUnitFlowType.VolumeFlowRate, .FlowType)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub FormOpensWithThePumpsData()
+        WithPumpForm(Sub(F)
+                         Assert.Equal(4, F.CMB_FourQuadDataSource.Items.Count)
+                         Assert.Equal("Ns 1500 - Sample Radial Flow (Preferred)", F.CMB_FourQuadDataSource.Text)
+                         Assert.Equal(50, F.GRD_FourQuad.Rows)
+                         Assert.Equal("225", F.GRD_FourQuad.TextMatrix(31, 0))
+                         Assert.Equal(0.5, At(F.GRA_4Q, "WH", 225))
+                         Assert.Equal(49, F.GRA_4Q.Series(1).Points.Count)
+                         F.CHK_Filter_Acceptable.Checked = False
+                         Assert.Equal(3, F.CMB_FourQuadDataSource.Items.Count)
+                         Assert.DoesNotContain("Axial", String.Join("|", F.CMB_FourQuadDataSource.Items.Cast(Of Object)))
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OkStoresTheSetAndCancelDoesNot()
+        WithPumpForm(Sub(F)
+                         F.CMB_FourQuadDataSource.AFTListSetSelectedItem(2, True)
+                         F.BTN_Cancel.PerformClick()
+                     End Sub)
+        Assert.Equal(1, JctObj(2).JPump.FourQuadDataSet)
+        WithPumpForm(Sub(F)
+                         F.CMB_FourQuadDataSource.AFTListSetSelectedItem(0, True)
+                         Assert.False(F.GRD_FourQuad.ReadOnly)
+                         F.GRD_FourQuad.TextMatrix(31, 1) = "0.5"
+                         F.GRD_FourQuad.TextMatrix(31, 2) = "0.5"
+                         F.GRD_FourQuad.TextMatrix(32, 1) = "0.4"
+                         F.GRD_FourQuad.TextMatrix(32, 2) = "0.45"
+                         Raise(F.GRD_FourQuad, "OnCellEndEdit", New DataGridViewCellEventArgs(1, 31))
+                         F.OPT_AngleType_B.Checked = True
+                         F.BTN_OK.PerformClick()
+                     End Sub)
+        With JctObj(2).JPump
+            Assert.Equal(0, .FourQuadDataSet)
+            Assert.True(.FourQuadAngleTypeB)
+            Assert.Equal({232.5, 0.4, 0.45}, .FourQuadUserData(1))
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub SuggestsTheNearestSet()
+        Dim Pump As New PumpData
+        Assert.Equal(1, Pump.GetSuggested4QDataSetIndex(1000, False))
+        Assert.Equal(2, Pump.GetSuggested4QDataSetIndex(3000, True))
+        Assert.Equal(3, Pump.GetSuggested4QDataSetIndex(6000, False))
+        Assert.Equal(2, Pump.GetSuggested4QDataSetIndex(6000, True))
+    End Sub
+
+    <Fact>
+    Public Sub CompareCurvesMeetTheStandardCurveAtTheReferencePoint()
+        WithPumpForm(Sub(F)
+                         F.OPT_TransMeth_BEP.Checked = True
+                         Assert.Equal(150, At(F.GRA_Head, "Four Quadrant Data", 1000), 6)
+                         Assert.Equal(80, At(F.GRA_Efficiency, "Four Quadrant Data", 1000), 6)
+                         Assert.Equal(47.35, At(F.GRA_Power, "Four Quadrant Data", 1000), 6)
+                         F.OPT_AngleType_B.Checked = True
+                         Assert.NotEqual(150, At(F.GRA_Head, "Four Quadrant Data", 1000), 1)
+
+                         F.OPT_AngleType_A.Checked = True
+                         F.OPT_TransMeth_SSOP.Checked = True
+                         Assert.True(F.TRK_4QOP.Visible)
+                         Assert.Equal(700, F.TRK_4QOP.Value)
+                         F.TXT_4QOPTestVal.Text = "500"
+                         Raise(F.TXT_4QOPTestVal, "OnLostFocus")
+                         Assert.Equal(175, At(F.GRA_Head, "Four Quadrant Data", 500), 6)
+                         F.TXT_4QOPTestVal.Text = "99999"
+                         Raise(F.TXT_4QOPTestVal, "OnLostFocus")
+                         Assert.Equal("500", F.TXT_4QOPTestVal.Text)
+                         Assert.Equal(500, F._4QOPTestPoint)
+
+                         F.OPT_TransMeth_Custom.Checked = True
+                         Assert.False(F.TRK_4QOP.Visible)
+                         F.TXT_TransMeth_Flow.Text = "1250"
+                         Assert.Equal(53.99, At(F.GRA_Power, "Four Quadrant Data", 1250), 6)
+                         F.TXT_TransMeth_Flow.Text = "abc"
+                         F.BTN_OK.PerformClick()
+                     End Sub)
+        Assert.Equal(-1, JctObj(2).JPump.FourQuadEntry_TransformFlow)
+        Assert.Equal(FourQuadTransType.atUserDefinedOP, JctObj(2).JPump.FourQuadEntry_TransformType)
+        Assert.Equal(500, JctObj(2).JPump.FourQuadEntry_TransformTestedOP)
+    End Sub
+
+    <Fact>
+    Public Sub SpecificSpeedEstimation()
+        WithPumpForm(Sub(F)
+                         Raise(F.LBL_EstNs, "OnClick")
+                         Assert.True(F.FLY_EstNs.IsPopupOpen)
+                         Assert.Equal("1000", F.TXT_Est_Flow.Text)
+                         Assert.Equal("Specific speed (US units): 1,313", F.LBL_Ns.Text)
+                         Assert.Equal("Ns 1500 - Sample Radial Flow", F.LBL_Ns_SuggestedSet.Text)
+                         F.TXT_Est_Speed.Text = "5000"
+                         Assert.Equal("Ns 3500 - Sample Mixed Flow", F.LBL_Ns_SuggestedSet.Text)
+                         F.BTN_Est_Select.PerformClick()
+                         Assert.Equal(2, F.CMB_FourQuadDataSource.AFTListSelectedValue)
+                         Assert.Equal(5000, F.FormJctObj.JPump.InertiaEstimate_RatedSpeed)
+
+                         F.CMB_Est_NumStages.SelectedItem = 3
+                         F.CMB_Est_NumStages.DroppedDown = True
+                         F.CMB_Est_NumStages.DroppedDown = False
+                         Assert.Equal("50", F.TXT_Est_Head.Text)
+
+                         Raise(F.LBL_EstNs, "OnClick")
+                         F.TXT_Est_Speed.Text = ""
+                         Raise(F.LBL_EstNs, "OnClick")
+                         Assert.Equal("", F.LBL_Ns_SuggestedSet.Text)
+                         Assert.False(F.BTN_Est_Select.Enabled)
+                         Assert.Same(F.TXT_Est_Speed, F.FLY_InfoPopup.OwnerControl)
+                         Assert.True(F.FLY_InfoPopup.IsPopupOpen)
+                     End Sub)
+        Assert.Equal(0, JctObj(2).JPump.InertiaEstimate_RatedSpeed)
+    End Sub
+
+    <Fact>
+    Public Sub GraphScaleAndCopy()
+        WithPumpForm(Sub(F)
+                         F.BTN_AdjustGraph.PerformClick()
+                         Assert.True(F.FLY_GraphScale.IsPopupOpen)
+                         For Each Entry As String() In {({"", "1", "Minimum Y-value is missing."}), ({"1", "", "Maximum Y-value is missing."}),
+                                                        ({"a", "1", "Y-Scale must be a number."}), ({"5", "1", "Maximum must be greater than minimum."})}
+                             F.TXT_scaleMin.Text = Entry(0)
+                             F.TXT_scaleMax.Text = Entry(1)
+                             Assert.Contains(Entry(2), WhileDialog(Sub() F.BTN_ScaleOK.PerformClick()))
+                         Next
+                         F.TXT_scaleMin.Text = "0"
+                         F.TXT_scaleMax.Text = "299.6"
+                         F.BTN_ScaleOK.PerformClick()
+                         Assert.False(F.FLY_GraphScale.IsPopupOpen)
+                         Assert.Equal(300, F.GRA_Head.AxisY.WholeRange.MaxValue)
+                         F.BTN_AdjustGraph.PerformClick()
+                         F.BTN_ScaleAUTO.PerformClick()
+                         Assert.Equal(183, F.GRA_Head.AxisY.WholeRange.MaxValue, 6)
+
+                         F.BTN_CopySet.PerformClick()
+                         Dim Copied As String = Clipboard.GetText
+                         Assert.StartsWith("Standard Curve" & vbCrLf & "Flow (gal/min)" & vbTab & "Head (feet)" & vbCrLf & "100" & vbTab & "183", Copied)
+                         Assert.Contains("Four Quadrant Data" & vbCrLf, Copied)
+                     End Sub)
+    End Sub
+
+End Class
