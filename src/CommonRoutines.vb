@@ -21,6 +21,12 @@ Module CommonRoutines
         End Try
     End Function
 
+    ''' <summary>Sets ProgName to the program's name and returns its number: 9 Impulse, 20 xStream.</summary>
+    Friend Function GetAppNumber(ByRef ProgName As String) As Integer
+        ProgName = AppName
+        Return If(AppName = "xStream", 20, If(AppName = "Impulse", 9, 0))
+    End Function
+
     Friend Function FileExists(ByVal FileName As String) As Boolean
         Return System.IO.File.Exists(FileName)
     End Function

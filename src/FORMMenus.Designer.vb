@@ -11,6 +11,8 @@ Partial Class FORMMenus
         Me.MNU_File_New = New System.Windows.Forms.ToolStripMenuItem("&New")
         Me.MNU_File_Open = New System.Windows.Forms.ToolStripMenuItem("&Open...")
         Me.MNU_File_Exit = New System.Windows.Forms.ToolStripMenuItem("E&xit")
+        Me.MNU_Analysis = New System.Windows.Forms.ToolStripMenuItem("&Analysis")
+        Me.MNU_Analysis_TransientCheckpoints = New System.Windows.Forms.ToolStripMenuItem("Transient &Checkpoints...")
         Me.MNU_Database = New System.Windows.Forms.ToolStripMenuItem("&Database")
         Me.MNU_Database_ShowContents = New System.Windows.Forms.ToolStripMenuItem("Show &Contents...")
         Me.MNU_Help = New System.Windows.Forms.ToolStripMenuItem("&Help")
@@ -24,9 +26,10 @@ Partial Class FORMMenus
         '
         'MNU_Main
         '
-        Me.MNU_Main.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MNU_File, Me.MNU_Database, Me.MNU_Help})
+        Me.MNU_Main.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MNU_File, Me.MNU_Analysis, Me.MNU_Database, Me.MNU_Help})
         Me.MNU_Main.Name = "MNU_Main"
         Me.MNU_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MNU_File_New, Me.MNU_File_Open, Me.MNU_File_Exit})
+        Me.MNU_Analysis.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MNU_Analysis_TransientCheckpoints})
         Me.MNU_Database.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MNU_Database_ShowContents})
         Me.MNU_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MNU_Help_Keyboard, Me.MNU_Help_Support, Me.tb_Help_HowtoOrder, Me.tb_Help_ChangeDemoOption, Me.MNU_Help_About})
         '
@@ -46,6 +49,8 @@ Partial Class FORMMenus
     Friend WithEvents MNU_File_New As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MNU_File_Open As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MNU_File_Exit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MNU_Analysis As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MNU_Analysis_TransientCheckpoints As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MNU_Database As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MNU_Database_ShowContents As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MNU_Help As System.Windows.Forms.ToolStripMenuItem

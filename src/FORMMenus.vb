@@ -21,6 +21,14 @@ Public Class FORMMenus
         FORMMDI.Close()
     End Sub
 
+    Private Sub MNU_Analysis_TransientCheckpoints_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MNU_Analysis_TransientCheckpoints.Click
+        Dim Data As New AnalysisSetup.TransientData
+        Call Data.SyncInternalData()
+        Using Dlg As New TransientCheckpoint_Form(Data)
+            Dlg.ShowDialog(FORMMDI)
+        End Using
+    End Sub
+
     Private Sub MNU_Database_ShowContents_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MNU_Database_ShowContents.Click
         Call DBReview()
     End Sub

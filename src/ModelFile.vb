@@ -2,7 +2,7 @@ Module ModelFile
 
     ''' <summary>
     ''' Empties the model: pipes, junctions, counts, fluid and scenarios. A new model has one
-    ''' scenario, the base scenario.
+    ''' scenario, the base scenario, and the default checkpoint settings.
     ''' </summary>
     Friend Sub ClearModel()
         MaxPipeIndex = 0
@@ -13,6 +13,7 @@ Module ModelFile
         SystemData = New SystemDataType
         ScenarioMgr = New ScenarioManager
         ScenarioMgr.Scenario.Add(New ScenarioData With {.Name = "Base Scenario", .FullPath = "Base Scenario"})
+        Call ComponentData.LoadTransientControlDefaults(ComponentData.TransientControl)
     End Sub
 
     ''' <summary>

@@ -1,0 +1,21 @@
+Module CommonNumbers
+
+    Friend Enum ValidationDataType
+        Int
+        DoubleFloat
+    End Enum
+
+    ''' <summary>True when Text parses as DataType and lies between Min and Max (each bound taken or not).</summary>
+    Friend Function ValueOK(ByVal Text As String, ByVal Min As Double, ByVal MinInclusive As Boolean, ByVal Max As Double, ByVal MaxInclusive As Boolean, ByVal DataType As ValidationDataType) As Boolean
+        Dim Value As Double
+        Dim IntValue As Integer
+        If DataType = ValidationDataType.Int Then
+            If Not Integer.TryParse(Text, IntValue) Then Return False
+            Value = IntValue
+        ElseIf Not Double.TryParse(Text, Value) Then
+            Return False
+        End If
+        Return If(MinInclusive, Value >= Min, Value > Min) AndAlso If(MaxInclusive, Value <= Max, Value < Max)
+    End Function
+
+End Module
