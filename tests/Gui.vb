@@ -20,14 +20,14 @@ Friend Module Gui
     End Sub
 
     ''' <summary>
-    ''' Runs Act. The first modal window that opens meanwhile is handed to Handle, then closed. Returns that window's caption, message and control texts.
+    ''' Runs Act. The newest modal window that opens meanwhile is handed to Handle (which may call WhileDialog again for a box opened from it), then closed. Returns that window's caption, message and control texts.
     ''' </summary>
     Friend Function WhileDialog(ByVal Act As Action, Optional ByVal Handle As Action(Of Form) = Nothing) As String
         Dim Seen As String = Nothing
         Dim Failure As Exception = Nothing
         Dim Closer As New Timer With {.Interval = 50}
         AddHandler Closer.Tick, Sub()
-                                    Dim Dlg As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Modal AndAlso F.Visible)
+                                    Dim Dlg As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(F) F.Modal AndAlso F.Visible)
                                     If Dlg Is Nothing Then Exit Sub
                                     Closer.Stop()
                                     Try
