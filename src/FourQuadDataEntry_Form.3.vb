@@ -47,6 +47,7 @@ Partial Public Class FourQuadDataEntry_Form
             Call Load_Length_Units(CMB_Est_ImpellerDiamUnits)
             If .InertiaEstimate_ImpellerUnits = "" OrElse .InertiaEstimate_ImpellerUnits = "None" Then
                 OPT_RatioOf1.Checked = True
+                Call CommonControls.Change_ComboBox_ListIndex(CMB_Est_ImpellerDiamUnits, "inches", False, False, False)
             Else
                 RadioButton2.Checked = True
                 TXT_Est_DiamMax.Text = CStr(.InertiaEstimate_ImpellerMax)
@@ -133,7 +134,8 @@ Partial Public Class FourQuadDataEntry_Form
         Dim Values(2) As Double
         FourQuadRows = New List(Of Double())
         For Row As Integer = 1 To GRD_FourQuad.Rows - 1
-            If Enumerable.Range(0, 3).All(Function(Col) Double.TryParse(GRD_FourQuad.TextMatrix(Row, Col), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, Values(Col))) Then
+            Dim GridRow As Integer = Row
+            If Enumerable.Range(0, 3).All(Function(Col) Double.TryParse(GRD_FourQuad.TextMatrix(GridRow, Col), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, Values(Col))) Then
                 FourQuadRows.Add(CType(Values.Clone, Double()))
             End If
         Next
@@ -152,7 +154,7 @@ Partial Public Class FourQuadDataEntry_Form
         Call DrawAllCompareGraphs()
     End Sub
 
-    Private Sub PNL_4QData_Resized(ByVal sender As Object, ByVal e As EventArgs) Handles PNL_4QData.PanelExpanded, PNL_4QData.PanelContracted
+    Private Sub PNL_4QData_Resized() Handles PNL_4QData.PanelExpanded, PNL_4QData.PanelContracted
         If FormJctObj Is Nothing Then Exit Sub
         Call DrawAndTransfer4QGraph(GraphTextSize)
         Call DrawAllCompareGraphs()

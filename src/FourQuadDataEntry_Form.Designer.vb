@@ -191,6 +191,9 @@ Partial Class FourQuadDataEntry_Form
         Me.PNL_SSOP.Visible = False
         Me.TXT_4QOPTestVal.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PNL_SSOP.Controls.Add(Me.TXT_4QOPTestVal)
+        Me.TAB_Head.Padding = New System.Windows.Forms.Padding(20, 0, 0, 0)
+        Me.TAB_Efficiency.Padding = Me.TAB_Head.Padding
+        Me.TAB_Power.Padding = Me.TAB_Head.Padding
         Me.TAB_Head.Controls.AddRange(New System.Windows.Forms.Control() {Me.TRK_4QOP, Me.PNL_SSOP, Me.GRA_Head})
         Me.TAB_Efficiency.Controls.Add(Me.GRA_Efficiency)
         Me.TAB_Power.Controls.Add(Me.GRA_Power)
@@ -430,6 +433,7 @@ Partial Class FourQuadDataEntry_Form
     Friend WithEvents TXT_Est_DiamAct As System.Windows.Forms.TextBox
     Friend WithEvents CMB_Est_ImpellerDiamUnits As CommonGUI.AFTUnitComboBox
     Friend WithEvents LBL_Ns As System.Windows.Forms.Label
+    Friend WithEvents BTN_Help_EstNs As System.Windows.Forms.Button
     Friend WithEvents FLY_GraphScale As DevExpress.Utils.FlyoutPanel
     Friend WithEvents LBL_scaleMin As System.Windows.Forms.Label
     Friend WithEvents TXT_scaleMin As System.Windows.Forms.TextBox

@@ -119,6 +119,7 @@ Public Class FourQuadTests
                          F.TXT_Est_Speed.Text = "5000"
                          Assert.Equal("Ns 3500 - Sample Mixed Flow", F.LBL_Ns_SuggestedSet.Text)
                          F.BTN_Est_Select.PerformClick()
+                         Assert.False(F.FLY_EstNs.IsPopupOpen)
                          Assert.Equal(2, F.CMB_FourQuadDataSource.AFTListSelectedValue)
                          Assert.Equal(5000, F.FormJctObj.JPump.InertiaEstimate_RatedSpeed)
 
@@ -127,7 +128,6 @@ Public Class FourQuadTests
                          F.CMB_Est_NumStages.DroppedDown = False
                          Assert.Equal("50", F.TXT_Est_Head.Text)
 
-                         Raise(F.LBL_EstNs, "OnClick")
                          F.TXT_Est_Speed.Text = ""
                          Raise(F.LBL_EstNs, "OnClick")
                          Assert.Equal("", F.LBL_Ns_SuggestedSet.Text)
@@ -159,9 +159,9 @@ Public Class FourQuadTests
                          Assert.Equal(183, F.GRA_Head.AxisY.WholeRange.MaxValue, 6)
 
                          F.BTN_CopySet.PerformClick()
-                         Dim Copied As String = Clipboard.GetText
-                         Assert.StartsWith("Standard Curve" & vbCrLf & "Flow (gal/min)" & vbTab & "Head (feet)" & vbCrLf & "100" & vbTab & "183", Copied)
-                         Assert.Contains("Four Quadrant Data" & vbCrLf, Copied)
+                         Dim Copied As String = Clipboard.GetText.Replace(vbCr, "")
+                         Assert.StartsWith("Standard Curve" & vbLf & "Flow (gal/min)" & vbTab & "Head (feet)" & vbLf & "100" & vbTab & "183", Copied)
+                         Assert.Contains("Four Quadrant Data" & vbLf, Copied)
                      End Sub)
     End Sub
 

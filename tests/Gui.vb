@@ -20,7 +20,8 @@ Friend Module Gui
     End Sub
 
     ''' <summary>
-    ''' Runs Act. The first new modal window that opens meanwhile is handed to Handle, then closed. Returns that window's caption, message and control texts.
+    ''' Runs Act. The first new modal window that opens meanwhile is handed to Handle (which may call
+    ''' WhileDialog again for a box opened from it), then closed. Returns that window's caption, message and control texts.
     ''' </summary>
     Friend Function WhileDialog(ByVal Act As Action, Optional ByVal Handle As Action(Of Form) = Nothing) As String
         Dim Seen As String = Nothing
