@@ -73,7 +73,7 @@ Partial Class DBShowContent_Form
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "DBShowContent_Form"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Database Contents"
         Me.ResumeLayout(False)
 

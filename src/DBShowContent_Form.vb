@@ -23,7 +23,7 @@ Public Class DBShowContent_Form
         Using Doc As New Printing.PrintDocument With {.DocumentName = Me.LBL_DBName.Text}
             AddHandler Doc.BeginPrint, Sub() PrintLine = 0
             AddHandler Doc.PrintPage, AddressOf PrintRecords
-            Using Preview As New PrintPreviewDialog With {.Document = Doc}
+            Using Preview As New PrintPreviewDialog With {.Document = Doc, .Size = New Size(700, 800), .StartPosition = FormStartPosition.CenterScreen}
                 Preview.ShowDialog(Me)
             End Using
         End Using

@@ -42,7 +42,7 @@ Partial Class Support_Form
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "Support_Form"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Support"
         Me.ResumeLayout(False)
 
