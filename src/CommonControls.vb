@@ -14,10 +14,9 @@ Module CommonControls
 
     ''' <summary>Puts the graph's picture on the clipboard.</summary>
     Friend Sub CopyGraph(ByVal Graph As QuickGraph)
-        Using Picture As New Bitmap(Graph.Width, Graph.Height)
-            Graph.DrawToBitmap(Picture, New Rectangle(Point.Empty, Graph.Size))
-            Clipboard.SetImage(Picture)
-        End Using
+        Dim Picture As New Bitmap(Graph.Width, Graph.Height) 'the clipboard keeps it
+        Graph.DrawToBitmap(Picture, New Rectangle(Point.Empty, Graph.Size))
+        Clipboard.SetImage(Picture)
     End Sub
 
     ''' <summary>

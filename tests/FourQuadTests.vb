@@ -158,6 +158,9 @@ Public Class FourQuadTests
                          F.BTN_ScaleAUTO.PerformClick()
                          Assert.Equal(183, F.GRA_Head.AxisY.WholeRange.MaxValue, 6)
 
+                         Clipboard.SetText("none")
+                         F.BTN_CopyImage.PerformClick()
+                         Assert.True(Clipboard.ContainsImage)
                          F.BTN_CopySet.PerformClick()
                          Dim Copied As String = Clipboard.GetText.Replace(vbCr, "")
                          Assert.StartsWith("Standard Curve" & vbLf & "Flow (gal/min)" & vbTab & "Head (feet)" & vbLf & "100" & vbTab & "183", Copied)
