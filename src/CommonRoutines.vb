@@ -52,6 +52,8 @@ Module CommonRoutines
     Friend Sub LaunchApp(ByVal Target As String, ByVal WindowStyle As Integer, ByVal Wait As Boolean, ByVal Args As String)
         Try
             Dim Info As New ProcessStartInfo(Target, Args) With {.UseShellExecute = True, .WindowStyle = If(WindowStyle = 0, ProcessWindowStyle.Hidden, ProcessWindowStyle.Normal)}
+            '...Mono's shell does not open addresses; the desktop's opener does...
+            If Environment.OSVersion.Platform = PlatformID.Unix AndAlso Target.Contains("://") Then Info = New ProcessStartInfo("xdg-open", Chr(34) & Target & Chr(34)) With {.UseShellExecute = False}
             Dim App As Process = Process.Start(Info)
             If Wait AndAlso App IsNot Nothing Then App.WaitForExit()
         Catch ex As Exception

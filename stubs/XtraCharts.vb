@@ -141,43 +141,42 @@ Namespace DevExpress.XtraCharts
 
   End Class
 
-  Public Class SeriesCollection
-    Inherits Collection(Of Series)
-    Private ReadOnly Chart As ChartControl
-    Friend Sub New(ByVal Chart As ChartControl)
+  ''' <summary>A collection that redraws its chart when it changes, and ties each series or title to the chart.</summary>
+  Public Class ChartCollection(Of T)
+    Inherits Collection(Of T)
+    Private ReadOnly Chart As Func(Of ChartControl)
+    Friend Sub New(ByVal Chart As Func(Of ChartControl))
       Me.Chart = Chart
     End Sub
-    Protected Overrides Sub InsertItem(ByVal Index As Integer, ByVal Item As Series)
-      Item.Chart = Chart : MyBase.InsertItem(Index, Item) : Chart.Changed()
+    Protected Overrides Sub InsertItem(ByVal Index As Integer, ByVal Item As T)
+      Tie(Item) : MyBase.InsertItem(Index, Item) : Chart()?.Changed()
     End Sub
-    Protected Overrides Sub SetItem(ByVal Index As Integer, ByVal Item As Series)
-      Item.Chart = Chart : MyBase.SetItem(Index, Item) : Chart.Changed()
+    Protected Overrides Sub SetItem(ByVal Index As Integer, ByVal Item As T)
+      Tie(Item) : MyBase.SetItem(Index, Item) : Chart()?.Changed()
     End Sub
     Protected Overrides Sub RemoveItem(ByVal Index As Integer)
-      MyBase.RemoveItem(Index) : Chart.Changed()
+      MyBase.RemoveItem(Index) : Chart()?.Changed()
     End Sub
     Protected Overrides Sub ClearItems()
-      MyBase.ClearItems() : Chart.Changed()
+      MyBase.ClearItems() : Chart()?.Changed()
+    End Sub
+    Private Sub Tie(ByVal Item As T)
+      If TypeOf Item Is Series Then CType(CObj(Item), Series).Chart = Chart()
+      If TypeOf Item Is ChartTitle Then CType(CObj(Item), ChartTitle).Chart = Chart()
+    End Sub
+  End Class
+
+  Public Class SeriesCollection
+    Inherits ChartCollection(Of Series)
+    Friend Sub New(ByVal Chart As ChartControl)
+      MyBase.New(Function() Chart)
     End Sub
   End Class
 
   Public Class ChartTitleCollection
-    Inherits Collection(Of ChartTitle)
-    Private ReadOnly Chart As ChartControl
+    Inherits ChartCollection(Of ChartTitle)
     Friend Sub New(ByVal Chart As ChartControl)
-      Me.Chart = Chart
-    End Sub
-    Protected Overrides Sub InsertItem(ByVal Index As Integer, ByVal Item As ChartTitle)
-      Item.Chart = Chart : MyBase.InsertItem(Index, Item) : Chart.Changed()
-    End Sub
-    Protected Overrides Sub SetItem(ByVal Index As Integer, ByVal Item As ChartTitle)
-      Item.Chart = Chart : MyBase.SetItem(Index, Item) : Chart.Changed()
-    End Sub
-    Protected Overrides Sub RemoveItem(ByVal Index As Integer)
-      MyBase.RemoveItem(Index) : Chart.Changed()
-    End Sub
-    Protected Overrides Sub ClearItems()
-      MyBase.ClearItems() : Chart.Changed()
+      MyBase.New(Function() Chart)
     End Sub
   End Class
 
@@ -193,22 +192,9 @@ Namespace DevExpress.XtraCharts
   End Class
 
   Public Class SeriesPointCollection
-    Inherits Collection(Of SeriesPoint)
-    Private ReadOnly Owner As Series
+    Inherits ChartCollection(Of SeriesPoint)
     Friend Sub New(ByVal Owner As Series)
-      Me.Owner = Owner
-    End Sub
-    Protected Overrides Sub InsertItem(ByVal Index As Integer, ByVal Item As SeriesPoint)
-      MyBase.InsertItem(Index, Item) : Owner.Chart?.Changed()
-    End Sub
-    Protected Overrides Sub SetItem(ByVal Index As Integer, ByVal Item As SeriesPoint)
-      MyBase.SetItem(Index, Item) : Owner.Chart?.Changed()
-    End Sub
-    Protected Overrides Sub RemoveItem(ByVal Index As Integer)
-      MyBase.RemoveItem(Index) : Owner.Chart?.Changed()
-    End Sub
-    Protected Overrides Sub ClearItems()
-      MyBase.ClearItems() : Owner.Chart?.Changed()
+      MyBase.New(Function() Owner.Chart)
     End Sub
   End Class
 
