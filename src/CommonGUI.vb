@@ -42,7 +42,9 @@ Namespace Global.CommonGUI
             Call SelectIndex(Me.FindStringExact(Text), RaiseChange)
         End Sub
 
+        '...a value or text that the list does not hold leaves the selection as it is...
         Private Sub SelectIndex(ByVal Index As Integer, ByVal RaiseChange As Boolean)
+            If Index < 0 Then Exit Sub
             Quiet = Not RaiseChange
             Me.SelectedIndex = Index
             Quiet = False

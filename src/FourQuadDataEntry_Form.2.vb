@@ -143,9 +143,9 @@ Partial Public Class FourQuadDataEntry_Form
 
     Dim POPTarget As Single = -1
 
-    ' Only whole test points from 1 up to the trackbar maximum are accepted; a fractional entry is
+    ' Only whole test points from the trackbar minimum up to its maximum are accepted; a fractional entry is
     ' floored, so 3.7 selects point 3.
-    If Single.TryParse(TXT_4QOPTestVal.Text, POPTarget) AndAlso POPTarget >= 1 AndAlso POPTarget <= TRK_4QOP.Maximum Then
+    If Single.TryParse(TXT_4QOPTestVal.Text, POPTarget) AndAlso POPTarget >= TRK_4QOP.Minimum AndAlso POPTarget <= TRK_4QOP.Maximum Then
       ' The field and the trackbar are set together so both hold the same point before the graphs
       ' redraw.
       _4QOPTestPoint = Floor(POPTarget)

@@ -110,10 +110,11 @@ Partial Public Class FourQuadDataEntry_Form
                 GRD_FourQuad.TextMatrix(Row, 2) = ""
             Next
         Else
-            GRD_FourQuad.Rows = Rows.Count + 1
-            For Row As Integer = 1 To Rows.Count
+            '...User Specified keeps empty rows after its own to grow into...
+            GRD_FourQuad.Rows = If(Index = 0, Math.Max(50, Rows.Count + 2), Rows.Count + 1)
+            For Row As Integer = 1 To GRD_FourQuad.Rows - 1
                 For Col As Integer = 0 To 2
-                    GRD_FourQuad.TextMatrix(Row, Col) = Rows(Row - 1)(Col).ToString(Globalization.CultureInfo.InvariantCulture)
+                    GRD_FourQuad.TextMatrix(Row, Col) = If(Row > Rows.Count, "", Rows(Row - 1)(Col).ToString(Globalization.CultureInfo.InvariantCulture))
                 Next
             Next
         End If
@@ -326,14 +327,15 @@ Partial Public Class FourQuadDataEntry_Form
         Next
         FLY_InfoPopup.HideBeakForm()
 
+        '...the listed units decide: while a choice refills its list, the other choice's list is shown...
         Dim Flow As Double = CommonNumbers.CDouble(TXT_Est_Flow.Text)
-        If OPT_Est_FlowMass.Checked Then
+        If MassFlowRateUnits.ContainsKey(CMB_Est_FlowUnits.Text) Then
             Flow = Flow / MassFlowRateUnits(CMB_Est_FlowUnits.Text) / rho * 448.831
         Else
             Flow = Flow / VolumetricFlowRateUnits(CMB_Est_FlowUnits.Text)
         End If
         Dim Head As Double = CommonNumbers.CDouble(TXT_Est_Head.Text)
-        If OPT_Est_HeadPress.Checked Then
+        If PressureDifferentialUnits.ContainsKey(CMB_Est_HeadUnits.Text) Then
             Head = Head / Convert_From_psid(CMB_Est_HeadUnits.Text) / HtoPressure(FormJctObj.GetUpstreamPipeIndex)
         Else
             Head = Head / Convert_From_ft(CMB_Est_HeadUnits.Text)
@@ -343,9 +345,25 @@ Partial Public Class FourQuadDataEntry_Form
         LBL_Ns_SuggestedSet.Text = GetPumpFourQuadText(FormJctObj.JPump.GetSuggested4QDataSetIndex(NsCalculated, True), False)
     End Sub
 
+    ''' <summary>
+    ''' True when each estimation box that holds text holds a number, as TransferEstimationDataToFormObj
+    ''' needs; else the flyout points at the first box that does not.
+    ''' </summary>
+    Private Function EstimationNumbersOK() As Boolean
+        For Each Box As TextBox In {TXT_Est_Flow, TXT_Est_Head, TXT_Est_Speed, TXT_Est_DiamMax, TXT_Est_DiamAct}
+            If Box.Text <> "" AndAlso Not IsNumeric(Box.Text) Then
+                If Not FLY_EstNs.IsPopupOpen Then FLY_EstNs.ShowBeakForm()
+                Call ShowPopupMessage("This must be a number.", Box, DevExpress.Utils.Win.PopupToolWindowAnchor.Right)
+                Return False
+            End If
+        Next
+        Return True
+    End Function
+
 #End Region
 
     Private Sub BTN_OK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BTN_OK.Click
+        If Not EstimationNumbersOK() Then Exit Sub
         Call Transfer4QInfoToFormObj(FormJctObj)
         Call TransferEstimationDataToFormObj(FormJctObj)
         With FormJctObj.JPump

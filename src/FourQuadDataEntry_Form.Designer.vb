@@ -365,7 +365,7 @@ Partial Class FourQuadDataEntry_Form
         AddHandler Me.BTN_ScaleOK.Click, AddressOf BTN_ScaleOK_Click
         AddHandler Me.BTN_ScaleAUTO.Click, AddressOf BTN_ScaleAUTO_Click
         AddHandler Me.BTN_ScaleCANCEL.Click, AddressOf BTN_ScaleCANCEL_Click
-        Me.ResumeLayout(False)
+        Me.ResumeLayout(True)
 
     End Sub
     Friend WithEvents PNL_Top As System.Windows.Forms.Panel

@@ -57,7 +57,7 @@ Partial Public Class FourQuadDataEntry_Form
                 _4QOP = True
                 TRK_4QOP.Visible = True
                 PNL_SSOP.Visible = True
-                TRK_4QOP.Left = QuadOpLocLBP.Point.X
+                TRK_4QOP.Left = GRA_Head.Left + QuadOpLocLBP.Point.X ' the chart's pixels, in the tab page
                 TRK_4QOP.Width = QuadOpLocUBP.Point.X - QuadOpLocLBP.Point.X
                 ' The vertical position always comes from GRA_Head, whichever tab is shown.
                 TRK_4QOP.Top = GRA_Head.Bottom - 25
@@ -189,6 +189,7 @@ Partial Public Class FourQuadDataEntry_Form
 
     Private Sub BTN_Est_Select_Click(sender As Object, e As EventArgs)
         Dim SSID As Integer
+        If Not EstimationNumbersOK() Then Exit Sub
         SSID = FormJctObj.JPump.GetSuggested4QDataSetIndex(NsCalculated, True)
         CMB_FourQuadDataSource.AFTListSetSelectedItem(SSID, True)
         LBL_Ns_SuggestedSet.Text = Pump_Mod.GetPumpFourQuadText(SSID, False)

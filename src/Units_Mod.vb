@@ -41,7 +41,7 @@ Module Units_Mod
         Return SystemData.ProjectFluid(1).Density / 144
     End Function
 
-    ''' <summary>Fills the unit list anew, each unit's value its place in the list.</summary>
+    ''' <summary>Fills the unit list anew, each unit's value its place in the list, and selects the first unit.</summary>
     Private Sub LoadUnits(ByVal Combo As CommonGUI.AFTUnitComboBox, ByVal Units As IEnumerable(Of String))
         Combo.BindStart()
         Combo.Items.Clear()
@@ -49,6 +49,7 @@ Module Units_Mod
             Combo.AFTListAdd(Unit, Combo.Items.Count)
         Next
         Combo.BindEnd()
+        Combo.SelectedIndex = 0
     End Sub
 
 End Module

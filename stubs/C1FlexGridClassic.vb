@@ -91,6 +91,13 @@ Namespace C1.Win.C1FlexGrid.Classic
       End Set
     End Property
 
+    ''' <summary>The wheel is left to the form's handler: the grid raises this and does not scroll by itself.</summary>
+    Public Shadows Event MouseWheel As MouseEventHandler
+
+    Protected Overrides Sub OnMouseWheel(ByVal e As MouseEventArgs)
+      RaiseEvent MouseWheel(Me, e)
+    End Sub
+
     ''' <summary>The last data row fully shown (0 when there are none).</summary>
     Public ReadOnly Property BottomRow As Integer
       Get

@@ -1,8 +1,8 @@
 Public Class FourQuadTests
 
     ''' <summary>Starts the program, double-clicks the showcase pump and hands its form to Handle.</summary>
-    Private Shared Sub WithPumpForm(ByVal Handle As Action(Of FourQuadDataEntry_Form))
-        StartProgram()
+    Private Shared Sub WithPumpForm(ByVal Handle As Action(Of FourQuadDataEntry_Form), Optional ByVal Restart As Boolean = True)
+        If Restart Then StartProgram()
         Dim Workspace As DiagramWorkspace = CodeBase.My.MyProject.Forms.FORMWorkspace.DiagramWS
         Workspace.SelectedIndex = 1
         WhileDialog(Sub() Raise(Workspace, "OnDoubleClick"), Sub(F) Handle(CType(F, FourQuadDataEntry_Form)))
@@ -63,6 +63,17 @@ Public Class FourQuadTests
             Assert.True(.FourQuadAngleTypeB)
             Assert.Equal({232.5, 0.4, 0.45}, .FourQuadUserData(1))
         End With
+        WithPumpForm(Sub(F)
+                         Assert.Equal(50, F.GRD_FourQuad.Rows)
+                         Assert.Equal("232.5", F.GRD_FourQuad.TextMatrix(2, 0))
+                         Assert.Equal("", F.GRD_FourQuad.TextMatrix(3, 0))
+                         F.GRD_FourQuad.TextMatrix(3, 0) = "240"
+                         F.GRD_FourQuad.TextMatrix(3, 1) = "0.3"
+                         F.GRD_FourQuad.TextMatrix(3, 2) = "0.4"
+                         Raise(F.GRD_FourQuad, "OnCellEndEdit", New DataGridViewCellEventArgs(2, 3))
+                         F.BTN_OK.PerformClick()
+                     End Sub, False)
+        Assert.Equal(3, JctObj(2).JPump.FourQuadUserData.Count)
     End Sub
 
     <Fact>
@@ -136,6 +147,54 @@ Public Class FourQuadTests
                          Assert.True(F.FLY_InfoPopup.IsPopupOpen)
                      End Sub)
         Assert.Equal(0, JctObj(2).JPump.InertiaEstimate_RatedSpeed)
+    End Sub
+
+    <Fact>
+    Public Sub EstimationUnitsAndNonNumbers()
+        WithPumpForm(Sub(F)
+                         Raise(F.LBL_EstNs, "OnClick")
+                         F.OPT_Est_FlowMass.Checked = True
+                         Assert.Equal("lbm/sec", F.CMB_Est_FlowUnits.Text)
+                         Assert.Equal("Specific speed (US units): 3,525", F.LBL_Ns.Text)
+                         F.OPT_Est_HeadPress.Checked = True
+                         Assert.Equal("psid", F.CMB_Est_HeadUnits.Text)
+                         Assert.Equal("Specific speed (US units): 1,880", F.LBL_Ns.Text)
+                         F.TXT_Est_Speed.Text = "1780abc"
+                         F.BTN_OK.PerformClick()
+                         Assert.Equal(DialogResult.None, F.DialogResult)
+                         Assert.Same(F.TXT_Est_Speed, F.FLY_InfoPopup.OwnerControl)
+                         F.TXT_Est_Speed.Text = "1780"
+                         F.TXT_Est_DiamMax.Text = "12in"
+                         F.TXT_Est_DiamAct.Text = "11"
+                         F.BTN_Est_Select.PerformClick()
+                         Assert.True(F.FLY_EstNs.IsPopupOpen)
+                         Assert.Same(F.TXT_Est_DiamMax, F.FLY_InfoPopup.OwnerControl)
+                         F.BTN_OK.PerformClick()
+                         Assert.Equal(DialogResult.None, F.DialogResult)
+                     End Sub)
+        Assert.Equal(0, JctObj(2).JPump.InertiaEstimate_RatedFlow)
+    End Sub
+
+    <Fact>
+    Public Sub SelectOfASetTheFilterHides()
+        WithPumpForm(Sub(F)
+                         F.CHK_Filter_Preferred.Checked = False
+                         Raise(F.LBL_EstNs, "OnClick")
+                         F.BTN_Est_Select.PerformClick()
+                         Assert.Equal(0, F.CMB_FourQuadDataSource.AFTListSelectedValue)
+                         Assert.Equal(50, F.GRD_FourQuad.Rows)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TestPointBelowTheTrackbarIsRefused()
+        WithPumpForm(Sub(F)
+                         F.OPT_TransMeth_SSOP.Checked = True
+                         F.TXT_4QOPTestVal.Text = "50"
+                         Raise(F.TXT_4QOPTestVal, "OnLostFocus")
+                         Assert.Equal(700, F.TRK_4QOP.Value)
+                         Assert.Equal("700", F.TXT_4QOPTestVal.Text)
+                     End Sub)
     End Sub
 
     <Fact>
