@@ -50,7 +50,7 @@ Public Class FORMMenus
 
     Private Sub MNU_Help_About_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MNU_Help_About.Click
         Dim Msg As String = GetAppVersionString(6) & vbNewLine & GetAppVersionString(3) & vbNewLine & vbNewLine
-        Msg &= GetCopyrightInfo(True) & vbNewLine & vbNewLine & GetWarningText()
+        Msg &= GetCopyrightInfo(True).Replace("&&", "&") & vbNewLine & vbNewLine & GetWarningText() '"&&" as a label with mnemonics shows it
         Call ShowMessage(Msg, MessageBoxButtons.OK, MessageBoxIcon.Information, FORMMDI, , , "About " & RENVEVIAAppName)
     End Sub
 

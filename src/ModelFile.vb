@@ -18,7 +18,8 @@ Module ModelFile
 
     ''' <summary>
     ''' Reads the model file ProjectPathName: one record a line, fields after "=" separated by
-    ''' commas, "'" starts a comment. The first scenario in the file is the current one.
+    ''' commas, "'" starts a comment. The first scenario in the file is the current one. A refused
+    ''' model leaves the model and the workspace empty.
     ''' </summary>
     Friend Sub OpenNamedBuildFile()
         Dim Pipes As New Dictionary(Of Integer, PipeData)
@@ -27,6 +28,7 @@ Module ModelFile
         Dim Pumps As New List(Of String())
 
         Call ClearModel()
+        Call FORMWorkspace.DiagramWS.RENVEVIAClear()
         For Each Line As String In System.IO.File.ReadAllLines(ProjectPathName)
             If Line.Contains("'") Then Line = Line.Substring(0, Line.IndexOf("'"))
             If Not Line.Contains("=") Then Continue For
@@ -48,11 +50,13 @@ Module ModelFile
         For Each Jct As JunctionCommon In Jcts
             If IsJctTypeValidForApp(Jct.JctType) = False Then
                 Call ShowMessage("Junction " & Jct.JctIndex & " is of a type (" & Jct.JctType & ") that " & RENVEVIAAppName & " does not have." & vbNewLine & vbNewLine & ProjectPathName, MessageBoxButtons.OK, MessageBoxIcon.Error, Nothing)
+                Call ClearModel()
                 Exit Sub
             End If
         Next
         If Pipes.Count > MaxAllowedPipes Then
             Call ShowMessage("This model has " & Pipes.Count & " pipes. " & RENVEVIAAppName & " allows at most " & MaxAllowedPipes & ".", MessageBoxButtons.OK, MessageBoxIcon.Error, Nothing)
+            Call ClearModel()
             Exit Sub
         End If
 

@@ -65,8 +65,10 @@ Public Class VersionTests
         Assert.Equal(62.3, SystemData.ProjectFluid(1).Density)
         Assert.Equal("Base Scenario", ScenarioMgr.Scenario(ScenarioMgr.CurrentNumber).Name)
 
-        Assert.Contains("(15)", OpenModel(ModelFile("Type.imp", "Junction=1,15,Bad", "Junction=2,2,A", "Pipe=1,1,2,2250,feet/sec,0")))
+        Assert.Contains("(15)", OpenModel(ModelFile("Type.imp", "Fluid=1,Oil,55", "Junction=1,15,Bad", "Junction=2,2,A", "Pipe=1,1,2,2250,feet/sec,0")))
         Assert.Equal(0, MaxJctIndex)
+        Assert.Equal("", SystemData.ProjectFluid(1).FluidName)
+        Assert.Empty(CodeBase.My.MyProject.Forms.FORMWorkspace.DiagramWS.Items)
 
         MaxAllowedPipes = 1
         Assert.Contains("at most 1", OpenModel(ModelFile("Cap.imp", "Junction=1,2,A", "Junction=2,2,B", "Pipe=1,1,2,1,feet/sec,0", "Pipe=2,2,1,1,feet/sec,0")))
@@ -158,7 +160,9 @@ Public Class VersionTests
     <Fact>
     Public Sub HelpMenuItems()
         StartProgram()
+        OpenModel(ModelFile("Sizing.imp", "Scenario=Sized,Base/Sized,1"))
         Dim About As String = WhileDialog(Sub() Menus.MNU_Help_About.PerformClick())
+        Assert.Contains("Vanderplaats Research & Development", About)
         Assert.Contains("RENVEVIA Impulse 10" & vbCrLf & "Version 10 Demo", About)
         Assert.Contains("Portions Copyright", About)
         Assert.Contains("Warning:  This product is licensed", About)
