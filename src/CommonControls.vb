@@ -21,11 +21,10 @@ Module CommonControls
 
     ''' <summary>
     ''' Puts the graph's series on the clipboard as tab-separated text: for each series its name,
-    ''' the axis titles and its points. A Title given goes on the first line.
+    ''' the axis titles and its points.
     ''' </summary>
     Friend Sub CopyGraphData(ByVal Graph As QuickGraph, ByVal Title As String)
         Dim Text As New System.Text.StringBuilder
-        If Title IsNot Nothing Then Text.AppendLine(Title)
         For Each Curve As DevExpress.XtraCharts.Series In Graph.Series
             Text.AppendLine(Curve.Name)
             Text.AppendLine(Graph.AxisX.Title.Text & vbTab & Graph.AxisY.Title.Text)
@@ -34,7 +33,7 @@ Module CommonControls
             Next
             Text.AppendLine()
         Next
-        If Text.Length > 0 Then Clipboard.SetText(Text.ToString)
+        Clipboard.SetText(Text.ToString)
     End Sub
 
 End Module

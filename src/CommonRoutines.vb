@@ -47,15 +47,14 @@ Module CommonRoutines
 
     ''' <summary>
     ''' Starts a program, or opens a document or web address with the program the system has for
-    ''' it. WindowStyle 0 hides the window.
+    ''' it.
     ''' </summary>
     Friend Sub LaunchApp(ByVal Target As String, ByVal WindowStyle As Integer, ByVal Wait As Boolean, ByVal Args As String)
         Try
-            Dim Info As New ProcessStartInfo(Target, Args) With {.UseShellExecute = True, .WindowStyle = If(WindowStyle = 0, ProcessWindowStyle.Hidden, ProcessWindowStyle.Normal)}
+            Dim Info As New ProcessStartInfo(Target, Args) With {.UseShellExecute = True}
             '...Mono's shell does not open addresses; the desktop's opener does...
             If Environment.OSVersion.Platform = PlatformID.Unix AndAlso Target.Contains("://") Then Info = New ProcessStartInfo("xdg-open", Chr(34) & Target & Chr(34)) With {.UseShellExecute = False}
-            Dim App As Process = Process.Start(Info)
-            If Wait AndAlso App IsNot Nothing Then App.WaitForExit()
+            Process.Start(Info)
         Catch ex As Exception
             Call ShowMessage("Cannot open " & Target & vbNewLine & vbNewLine & ex.Message, MessageBoxButtons.OK, MessageBoxIcon.Error, Nothing)
         End Try
@@ -65,18 +64,10 @@ Module CommonRoutines
         Return ScenarioMgr.Scenario.Any(Function(S) S.UsesAutomatedSizing)
     End Function
 
-    ''' <summary>
-    ''' Starts (Start True) or ends a use of a licence feature through oShafer. A refusal leaves
-    ''' TransactionID 0.
-    ''' </summary>
+    ''' <summary>Starts a use of a licence feature through oShafer. A refusal leaves TransactionID 0.</summary>
     Friend Sub FeatureStartAndStop(ByVal ModuleName As String, ByVal Feature As String, ByVal Reserved As Object, ByVal Start As Boolean, ByRef TransactionID As Integer, ByRef Description As String)
-        If Start Then
-            Description = ModuleName & ":" & Feature
-            TransactionID = oShafer.FeatureStart(LicenseCodeComputerUser, Description)
-        Else
-            If TransactionID > 0 Then oShafer.FeatureEnd(LicenseCodeComputerUser, Description, TransactionID)
-            TransactionID = 0
-        End If
+        Description = ModuleName & ":" & Feature
+        TransactionID = oShafer.FeatureStart(LicenseCodeComputerUser, Description)
     End Sub
 
 End Module

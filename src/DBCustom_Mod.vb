@@ -7,11 +7,9 @@ Module DBCustom_Mod
     Friend Function ConnectedDatabases() As Dictionary(Of String, String)
         Dim Found As New Dictionary(Of String, String)
         Dim Folder As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "Databases")
-        If System.IO.Directory.Exists(Folder) Then
-            For Each DBFile As String In System.IO.Directory.GetFiles(Folder, "*.dat")
-                Found(System.IO.File.ReadLines(DBFile).FirstOrDefault & "") = DBFile
-            Next
-        End If
+        For Each DBFile As String In System.IO.Directory.GetFiles(Folder, "*.dat")
+            Found(System.IO.File.ReadLines(DBFile).FirstOrDefault) = DBFile
+        Next
         Return Found
     End Function
 

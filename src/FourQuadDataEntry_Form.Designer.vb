@@ -97,7 +97,6 @@ Partial Class FourQuadDataEntry_Form
         Me.PNL_Top.Height = 38
         Me.LBL_4QSource.SetBounds(8, 11, 150, 18)
         Me.LBL_4QSource.Text = "Four Quadrant Data Set:"
-        Me.CMB_FourQuadDataSource.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CMB_FourQuadDataSource.SetBounds(160, 8, 340, 21)
         Me.BTN_Help_4QSource.SetBounds(504, 7, 26, 24)
         Me.BTN_Help_4QSource.Text = "?"
@@ -119,8 +118,6 @@ Partial Class FourQuadDataEntry_Form
         Me.PNL_4QData.Caption = "Four Quadrant Data"
         Me.PNL_4QData.CollapsedImage = My.Resources.Resources.chevrondown
         Me.PNL_4QData.ExpandedImage = My.Resources.Resources.chevronup
-        Me.PNL_4QData.HasHeader = True
-        Me.PNL_4QData.FillHeaderWithButton = True
         Me.PNL_4QData.HeaderHeight = 25
         Me.PNL_4QData.ExpandedHeight = 220
         Me.PNL_4QData.IsExpanded = True
@@ -233,7 +230,6 @@ Partial Class FourQuadDataEntry_Form
         Me.OPT_Est_FlowMass.SetBounds(105, 18, 90, 22)
         Me.OPT_Est_FlowMass.Text = "Mass"
         Me.TXT_Est_Flow.SetBounds(8, 46, 90, 20)
-        Me.CMB_Est_FlowUnits.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CMB_Est_FlowUnits.SetBounds(104, 46, 92, 21)
         Me.FRM_Est_Flow.Controls.AddRange(New System.Windows.Forms.Control() {Me.OPT_Est_FlowVol, Me.OPT_Est_FlowMass, Me.TXT_Est_Flow, Me.CMB_Est_FlowUnits})
         Me.FRM_Est_Head.SetBounds(222, 32, 205, 76)
@@ -243,7 +239,6 @@ Partial Class FourQuadDataEntry_Form
         Me.OPT_Est_HeadPress.SetBounds(105, 18, 90, 22)
         Me.OPT_Est_HeadPress.Text = "Pressure"
         Me.TXT_Est_Head.SetBounds(8, 46, 90, 20)
-        Me.CMB_Est_HeadUnits.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CMB_Est_HeadUnits.SetBounds(104, 46, 92, 21)
         Me.FRM_Est_Head.Controls.AddRange(New System.Windows.Forms.Control() {Me.OPT_Est_HeadHGL, Me.OPT_Est_HeadPress, Me.TXT_Est_Head, Me.CMB_Est_HeadUnits})
         Me.LBL_Est_Speed.SetBounds(8, 118, 80, 18)
@@ -267,7 +262,6 @@ Partial Class FourQuadDataEntry_Form
         Me.LBL_Est_DiamAct.SetBounds(0, 32, 100, 18)
         Me.LBL_Est_DiamAct.Text = "Actual diameter"
         Me.TXT_Est_DiamAct.SetBounds(104, 30, 70, 20)
-        Me.CMB_Est_ImpellerDiamUnits.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CMB_Est_ImpellerDiamUnits.SetBounds(182, 16, 100, 21)
         Me.PNL_ImpellerRatio.Controls.AddRange(New System.Windows.Forms.Control() {Me.LBL_Est_DiamMax, Me.TXT_Est_DiamMax, Me.LBL_Est_DiamAct, Me.TXT_Est_DiamAct, Me.CMB_Est_ImpellerDiamUnits})
         Me.FRM_Est_Impeller.Controls.AddRange(New System.Windows.Forms.Control() {Me.OPT_RatioOf1, Me.RadioButton2, Me.PNL_ImpellerRatio})

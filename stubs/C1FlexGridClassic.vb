@@ -10,9 +10,6 @@ Namespace C1.Win.C1FlexGrid.Classic
   Public Class C1FlexGridClassic
     Inherits DataGridView
 
-    ' Data rows wanted; a DataGridView holds no rows while it has no columns.
-    Private DataRows As Integer
-
     Public Sub New()
       RowHeadersVisible = False
       AllowUserToAddRows = False
@@ -22,40 +19,27 @@ Namespace C1.Win.C1FlexGrid.Classic
     ''' <summary>Row count, the header row included; setting it adds or removes data rows.</summary>
     Public Shadows Property Rows As Integer
       Get
-        Return If(ColumnCount > 0, MyBase.Rows.Count, DataRows) + 1
+        Return MyBase.Rows.Count + 1
       End Get
       Set(ByVal Value As Integer)
-        DataRows = Math.Max(0, Value - 1)
-        FitRows()
+        Dim DataRows = Math.Max(0, Value - 1)
+        If MyBase.Rows.Count < DataRows Then MyBase.Rows.Add(DataRows - MyBase.Rows.Count)
+        If MyBase.Rows.Count = DataRows Then Return
+        Do While MyBase.Rows.Count > DataRows
+          MyBase.Rows.RemoveAt(MyBase.Rows.Count - 1)
+        Loop
+        TopRow = TopRow ' scrolls back onto the rows left (Mono's grid may stay past them)
       End Set
     End Property
 
-    ''' <summary>Column count; setting it adds or removes plain text columns (not sortable).</summary>
-    Public Property Cols As Integer
-      Get
-        Return ColumnCount
-      End Get
+    ''' <summary>Column count, set once before the rows; setting it adds plain text columns (not sortable).</summary>
+    Public WriteOnly Property Cols As Integer
       Set(ByVal Value As Integer)
-        If ColumnCount > 0 Then DataRows = MyBase.Rows.Count
-        Do While ColumnCount > Math.Max(0, Value)
-          Columns.RemoveAt(ColumnCount - 1)
-        Loop
         Do While ColumnCount < Value
           Columns.Add(New DataGridViewTextBoxColumn With {.SortMode = DataGridViewColumnSortMode.NotSortable})
         Loop
-        FitRows()
       End Set
     End Property
-
-    Private Sub FitRows()
-      If ColumnCount = 0 Then Return
-      If MyBase.Rows.Count < DataRows Then MyBase.Rows.Add(DataRows - MyBase.Rows.Count)
-      If MyBase.Rows.Count = DataRows Then Return
-      Do While MyBase.Rows.Count > DataRows
-        MyBase.Rows.RemoveAt(MyBase.Rows.Count - 1)
-      Loop
-      TopRow = TopRow ' scrolls back onto the rows left (Mono's grid may stay past them)
-    End Sub
 
     ''' <summary>A cell's text ("" when empty); row 0 is the header text.</summary>
     Public Property TextMatrix(ByVal Row As Integer, ByVal Col As Integer) As String

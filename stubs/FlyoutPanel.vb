@@ -22,9 +22,7 @@ Namespace DevExpress.Utils.Win
     Top
     Right
     Bottom
-    Center
     TopLeft
-    TopRight
   End Enum
 
 End Namespace
@@ -74,8 +72,6 @@ Namespace DevExpress.Utils
             Case PopupToolWindowAnchor.Top : X = CX : Y = O.Top - Height
             Case PopupToolWindowAnchor.Bottom : X = CX : Y = O.Bottom
             Case PopupToolWindowAnchor.TopLeft : X = O.Left : Y = O.Top - Height
-            Case PopupToolWindowAnchor.TopRight : X = O.Right - Width : Y = O.Top - Height
-            Case PopupToolWindowAnchor.Center : X = CX : Y = CY
           End Select
         End If
         Dim Room = Host.ClientSize

@@ -48,10 +48,6 @@ Namespace DevExpress.XtraCharts
       Return Measurer.MeasureString(If(Text, ""), F)
     End Function
 
-    Private Function LabelFont(ByVal A As Axis) As Font
-      Return If(A.Label.Font, Font)
-    End Function
-
     ''' <summary>Round tick values along a range drawn over Length pixels, some 40 pixels apart.</summary>
     Private Shared Function Ticks(ByVal R As Range, ByVal Length As Single) As List(Of Double)
       Dim Lo = Math.Min(R.MinValue, R.MaxValue), Hi = Math.Max(R.MinValue, R.MaxValue), List As New List(Of Double)
@@ -70,15 +66,15 @@ Namespace DevExpress.XtraCharts
 
     ''' <summary>The plot rectangle, inside the titles, axis labels and legend.</summary>
     Friend Function PlotArea() As RectangleF
-      Dim AX = XY.AxisX, AY = XY.AxisY, Top = Gap + Measure("0", LabelFont(AY)).Height / 2, Left = Gap, Right = Width - Gap
+      Dim AX = XY.AxisX, AY = XY.AxisY, Top = Gap + Measure("0", Font).Height / 2, Left = Gap, Right = Width - Gap
       For Each T In Titles
         Top += Measure(T.Text, If(T.Font, TitleFont)).Height
       Next
-      Dim Bottom = Height - Gap - Measure("0", LabelFont(AX)).Height - Tick - Measure(AX.Title.Text, If(AX.Title.Font, Font)).Height
+      Dim Bottom = Height - Gap - Measure("0", Font).Height - Tick - Measure(AX.Title.Text, If(AX.Title.Font, Font)).Height
       Left += Measure(AY.Title.Text, If(AY.Title.Font, Font)).Height + Tick
-      Left += Ticks(AY.WholeRange, Bottom - Top).Max(Function(V) Measure(AY.Label.Format(V), LabelFont(AY)).Width)
+      Left += Ticks(AY.WholeRange, Bottom - Top).Max(Function(V) Measure(AY.Label.Format(V), Font).Width)
       If Series.Count > 0 Then Right -= Series.Max(Function(S) Measure(S.Name, Font).Width) + 24
-      Right -= Measure(AX.Label.Format(AX.WholeRange.MaxValue), LabelFont(AX)).Width / 2
+      Right -= Measure(AX.Label.Format(AX.WholeRange.MaxValue), Font).Width / 2
       Return RectangleF.FromLTRB(Left, Top, Math.Max(Left + 1, Right), Math.Max(Top + 1, Bottom))
     End Function
 
@@ -104,16 +100,16 @@ Namespace DevExpress.XtraCharts
       If Series.Count = 0 Then Return
       Dim P = PlotArea(), AX = XY.AxisX, AY = XY.AxisY
       For Each V In Ticks(AY.WholeRange, P.Height)
-        Dim PY = ToPixel(0, V, P).Y, Text = AY.Label.Format(V), Size = Measure(Text, LabelFont(AY))
+        Dim PY = ToPixel(0, V, P).Y, Text = AY.Label.Format(V), Size = Measure(Text, Font)
         G.DrawLine(Pens.Gainsboro, P.Left, PY, P.Right, PY)
         G.DrawLine(Pens.Black, P.Left - Tick, PY, P.Left, PY)
-        G.DrawString(Text, LabelFont(AY), Brushes.Black, P.Left - Tick - Size.Width, PY - Size.Height / 2)
+        G.DrawString(Text, Font, Brushes.Black, P.Left - Tick - Size.Width, PY - Size.Height / 2)
       Next
       For Each V In Ticks(AX.WholeRange, P.Width / 2)
-        Dim PX = ToPixel(V, 0, P).X, Text = AX.Label.Format(V), Size = Measure(Text, LabelFont(AX))
+        Dim PX = ToPixel(V, 0, P).X, Text = AX.Label.Format(V), Size = Measure(Text, Font)
         G.DrawLine(Pens.Gainsboro, PX, P.Top, PX, P.Bottom)
         G.DrawLine(Pens.Black, PX, P.Bottom, PX, P.Bottom + Tick)
-        G.DrawString(Text, LabelFont(AX), Brushes.Black, PX - Size.Width / 2, P.Bottom + Tick)
+        G.DrawString(Text, Font, Brushes.Black, PX - Size.Width / 2, P.Bottom + Tick)
       Next
       G.DrawRectangle(Pens.Black, P.X, P.Y, P.Width, P.Height)
       Dim TF = If(AX.Title.Font, Font), TS = Measure(AX.Title.Text, TF)
@@ -127,7 +123,7 @@ Namespace DevExpress.XtraCharts
       Y = P.Top
       For I = 0 To Series.Count - 1
         Dim S = Series(I), H = Measure(S.Name, Font).Height
-        Using Line As New Pen(If(S.Color.IsEmpty, Palette(I Mod Palette.Length), S.Color), 2)
+        Using Line As New Pen(Palette(I Mod Palette.Length), 2)
           Dim Pts = S.Points.Select(Function(Q) ToPixel(Q.Argument, Q.Value, P)).Where(Function(Q) Not Single.IsNaN(Q.X + Q.Y)).ToArray
           G.SetClip(RectangleF.Inflate(P, 1, 1))
           If Pts.Length > 1 Then G.DrawLines(Line, Pts) Else If Pts.Length = 1 Then G.DrawEllipse(Line, Pts(0).X - 2, Pts(0).Y - 2, 4, 4)
@@ -150,12 +146,6 @@ Namespace DevExpress.XtraCharts
     End Sub
     Protected Overrides Sub InsertItem(ByVal Index As Integer, ByVal Item As T)
       Tie(Item) : MyBase.InsertItem(Index, Item) : Chart()?.Changed()
-    End Sub
-    Protected Overrides Sub SetItem(ByVal Index As Integer, ByVal Item As T)
-      Tie(Item) : MyBase.SetItem(Index, Item) : Chart()?.Changed()
-    End Sub
-    Protected Overrides Sub RemoveItem(ByVal Index As Integer)
-      MyBase.RemoveItem(Index) : Chart()?.Changed()
     End Sub
     Protected Overrides Sub ClearItems()
       MyBase.ClearItems() : Chart()?.Changed()
@@ -184,8 +174,6 @@ Namespace DevExpress.XtraCharts
     Friend Chart As ChartControl
     Public Property Name As String
     Public ReadOnly Property Points As New SeriesPointCollection(Me)
-    ''' <summary>Color.Empty: a colour from the palette, by the series' place in the chart.</summary>
-    Public Property Color As Color
     Public Sub New(ByVal Name As String)
       Me.Name = Name
     End Sub
@@ -244,27 +232,18 @@ Namespace DevExpress.XtraCharts
     Friend Sub New(ByVal Owner As Axis)
       Me.Owner = Owner
     End Sub
-    Public Property MinValue As Double
+    Public ReadOnly Property MinValue As Double
       Get
         Return Lo
       End Get
-      Set(ByVal Value As Double)
-        SetMinMaxValues(Value, Hi)
-      End Set
     End Property
-    Public Property MaxValue As Double
+    Public ReadOnly Property MaxValue As Double
       Get
         Return Hi
       End Get
-      Set(ByVal Value As Double)
-        SetMinMaxValues(Lo, Value)
-      End Set
     End Property
     ''' <summary>True: the range comes from the data (setting True returns to it).</summary>
-    Public Property Auto As Boolean
-      Get
-        Return IsAuto
-      End Get
+    Public WriteOnly Property Auto As Boolean
       Set(ByVal Value As Boolean)
         IsAuto = Value
         If Value Then Owner.Chart?.Changed()
@@ -318,15 +297,9 @@ Namespace DevExpress.XtraCharts
   Public Class AxisLabel
     ''' <summary>"{V}" or "{V:format}" (a .NET numeric format, e.g. "{V:F2}"): the tick labels' text.</summary>
     Public Property TextPattern As String = "{V}"
-    ''' <summary>Nothing: the chart's font.</summary>
-    Public Property Font As Font
 
     Friend Function Format(ByVal V As Double) As String
-      Try
-        Return String.Format(If(TextPattern, "{V}").Replace("{V", "{0"), V)
-      Catch Ex As FormatException
-        Return V.ToString()
-      End Try
+      Return String.Format(If(TextPattern, "{V}").Replace("{V", "{0"), V)
     End Function
   End Class
 

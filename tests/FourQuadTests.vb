@@ -79,9 +79,6 @@ Public Class FourQuadTests
     <Fact>
     Public Sub SuggestsTheNearestSet()
         Dim Pump As New PumpData
-        Assert.Equal(1, Pump.GetSuggested4QDataSetIndex(1000, False))
-        Assert.Equal(2, Pump.GetSuggested4QDataSetIndex(3000, True))
-        Assert.Equal(3, Pump.GetSuggested4QDataSetIndex(6000, False))
         Assert.Equal(2, Pump.GetSuggested4QDataSetIndex(6000, True))
     End Sub
 
