@@ -93,24 +93,25 @@ Public Class AS_TransientCheckpointUC
 
     ''' <summary>
     ''' Writes the screen back into ComponentData.TransientControl. A text box that fails to parse
-    ''' stores 0, because TryParse writes 0 on failure. For example, "abc" in the file limit saves
-    ''' 0. The warning icons do not stop this.
+    ''' keeps the stored value. For example, "abc" in the file limit leaves the limit as it was.
     ''' </summary>
     Friend Sub TransferData()
+        Dim ParsedInteger As Integer
+        Dim ParsedDouble As Double
         With ComponentData.TransientControl
             .CheckpointWriteAtEndOfRun = Me.CHK_CheckpointWriteAtEndOfRun.Checked
-            Integer.TryParse(Me.TXT_CheckpointOnErrorFileLimit.Text, .CheckpointOnErrorFileLimit)
+            If Integer.TryParse(Me.TXT_CheckpointOnErrorFileLimit.Text, ParsedInteger) Then .CheckpointOnErrorFileLimit = ParsedInteger
             .CheckpointCreateAtTimeOpt = CType(Me.CMB_SpecifiedTime.AFTListSelectedValue, ComponentData.CheckpointDiagFreq)
             ' Parsed with the current culture, the same way the value was written out by ToString
             ' in LoadData.
-            Double.TryParse(Me.TXT_CheckpointSpecifiedTime.Text, .CheckpointSpecifiedTime)
+            If Double.TryParse(Me.TXT_CheckpointSpecifiedTime.Text, ParsedDouble) Then .CheckpointSpecifiedTime = ParsedDouble
             .CheckpointSpecifiedTimeUnits = Me.CMB_CheckpointSpecifiedTimeUnits.AFTListSelectedNameText
             .CheckpointCreateAtStepOpt = CType(Me.CMB_SpecifiedTimeStep.AFTListSelectedValue, ComponentData.CheckpointDiagFreq)
-            Integer.TryParse(Me.TXT_CheckpointSpecifiedStep.Text, .CheckpointSpecifiedStep)
+            If Integer.TryParse(Me.TXT_CheckpointSpecifiedStep.Text, ParsedInteger) Then .CheckpointSpecifiedStep = ParsedInteger
             .CheckpointCreateAtPeriodicStepOpt = CType(Me.CMB_PeriodicSteps.AFTListSelectedValue, ComponentData.CheckpointDiagFreq)
-            Integer.TryParse(Me.TXT_CheckpointSpecifiedStepInterval.Text, .CheckpointSpecifiedStepInterval)
+            If Integer.TryParse(Me.TXT_CheckpointSpecifiedStepInterval.Text, ParsedInteger) Then .CheckpointSpecifiedStepInterval = ParsedInteger
             .CheckpointCreateForFinalStepsOpt = CType(Me.CMB_FinalSteps.AFTListSelectedValue, ComponentData.CheckpointDiagFreq)
-            Integer.TryParse(Me.TXT_CheckpointSpecifiedFinalStepCount.Text, .CheckpointSpecifiedFinalStepCount)
+            If Integer.TryParse(Me.TXT_CheckpointSpecifiedFinalStepCount.Text, ParsedInteger) Then .CheckpointSpecifiedFinalStepCount = ParsedInteger
         End With
         ' Must follow the writes above, since it copies TransientControl into CheckpointData.
         Call Me.CheckpointData.SyncInternalData() 'Copy "TransientControl" into 'CheckpointData'
@@ -125,7 +126,7 @@ Public Class AS_TransientCheckpointUC
 
     ''' <summary>
     ''' An option set to Never disables its text box and hides its icon. A bad entry there shows no
-    ''' warning and is still saved by TransferData.
+    ''' warning and is still saved by TransferData where it parses.
     ''' </summary>
     Private Sub UpdateControls()
         'Do not run while the form is being filled with data.

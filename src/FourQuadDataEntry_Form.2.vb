@@ -125,7 +125,7 @@ Partial Public Class FourQuadDataEntry_Form
 
     ' The flyout's beak points at the control passed in.
     FLY_InfoPopup.OwnerControl = Control
-    FLY_InfoPopup.Options.AnchorType = CType(3, PopupToolWindowAnchor)
+    FLY_InfoPopup.Options.AnchorType = AnchorType
     LBL_InfoPopup.Text = Message
 
     FLY_InfoPopup.Width = 220

@@ -10,7 +10,7 @@ Partial Public Class FourQuadDataEntry_Form
     Private rho As Double 'lbm/ft3
     Private NsCalculated As Double
     Private AutomaticallyScale() As Boolean = {True, True, True, True} 'by tab
-    Private YScale(3) As Point 'the user's Y scale by tab: (minimum, maximum)
+    Private YScale(3) As PointF 'the user's Y scale by tab: (minimum, maximum)
     Private FourQuadRows As New List(Of Double()) 'the grid's rows: angle, WH, WB
 
     Friend Sub New(ByVal Jct As JunctionCommon)

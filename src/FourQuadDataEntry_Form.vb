@@ -132,12 +132,12 @@ Partial Public Class FourQuadDataEntry_Form
                 TRK_4QOP.Value = CInt(FormatNumber(JVar(1), 2))
             End If
         Else
-            ' A stored point above the new Maximum is reset to half of Maximum in the trackbar,
-            ' the text box and _4QOPTestPoint, so all three agree.
-            If _4QOPTestPoint > TRK_4QOP.Maximum Then
-                TRK_4QOP.Value = Math.Floor(TRK_4QOP.Maximum / 2)
-                TXT_4QOPTestVal.Text = Math.Floor(TRK_4QOP.Maximum / 2)
-                _4QOPTestPoint = Math.Floor(TRK_4QOP.Maximum / 2)
+            ' A stored point outside the trackbar's range is reset to half of Maximum (or to Minimum,
+            ' where that is higher) in _4QOPTestPoint, the trackbar and the text box, so all three agree.
+            If _4QOPTestPoint > TRK_4QOP.Maximum OrElse _4QOPTestPoint < TRK_4QOP.Minimum Then
+                _4QOPTestPoint = Math.Max(TRK_4QOP.Minimum, Math.Floor(TRK_4QOP.Maximum / 2))
+                TRK_4QOP.Value = _4QOPTestPoint
+                TXT_4QOPTestVal.Text = _4QOPTestPoint
             Else
                 TRK_4QOP.Value = _4QOPTestPoint
                 TXT_4QOPTestVal.Text = _4QOPTestPoint
@@ -417,9 +417,8 @@ Partial Public Class FourQuadDataEntry_Form
                             TXT_scaleMax.Focus()
                         Else
                             AutomaticallyScale(TAB_Curve.SelectedIndex) = False
-                            ' The limits are stored as a Point(min, max) of rounded integers. For
-                            ' example, 0.4 and 2.6 become (0, 3), and 1.2 and 1.4 both become 1.
-                            YScale(TAB_Curve.SelectedIndex) = New Point(CInt(CommonNumbers.CDouble(TXT_scaleMin.Text)), CInt(CommonNumbers.CDouble(TXT_scaleMax.Text)))
+                            ' The limits are stored as a PointF(min, max), fractions kept.
+                            YScale(TAB_Curve.SelectedIndex) = New PointF(CSng(CommonNumbers.CDouble(TXT_scaleMin.Text)), CSng(CommonNumbers.CDouble(TXT_scaleMax.Text)))
                             FLY_GraphScale.HideBeakForm()
                             DrawAllCompareGraphs()
                         End If

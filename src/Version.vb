@@ -420,6 +420,7 @@ Module Version
 
         SForm = New Support_Form()
         SForm.ShowDialog()
+        SForm.Dispose()
 
     End Sub
 
@@ -920,6 +921,7 @@ BAILOUT1:
         Cursor.Current = Cursors.WaitCursor
         Dim DBReviewForm As New DBShowContent_Form
         DBReviewForm.ShowDialog()
+        DBReviewForm.Dispose()
 
     End Sub
 
@@ -960,6 +962,7 @@ BAILOUT1:
         DBShowForm.BTN_Show.Enabled = True
         DBShowForm.BTN_Print.Enabled = True
         DBShowForm.ShowDialog()
+        DBShowForm.Dispose()
 
     End Sub
 

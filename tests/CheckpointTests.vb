@@ -29,7 +29,7 @@ Public Class CheckpointTests
                 Assert.Equal((2.5).ToString, P.TXT_CheckpointSpecifiedTime.Text)
                 Assert.Equal("minutes", P.CMB_CheckpointSpecifiedTimeUnits.Text)
                 P.TXT_CheckpointOnErrorFileLimit.Text = "8"
-                P.TXT_CheckpointSpecifiedStepInterval.Text = "abc" 'fails to parse: stored as 0
+                P.TXT_CheckpointSpecifiedStepInterval.Text = "abc" 'fails to parse: the stored 100 stays
                 P.CHK_CheckpointWriteAtEndOfRun.Checked = True
                 P.CMB_FinalSteps.SelectedIndex = 0
                 Dlg.BTN_OK.PerformClick()
@@ -37,7 +37,7 @@ Public Class CheckpointTests
         Assert.Contains("Diagnostic Checkpoints", Shown)
         For Each Stored As ComponentData.TransientControlStyle In {ComponentData.TransientControl, Panel.CheckpointData.Checkpoint}
             Assert.Equal(8, Stored.CheckpointOnErrorFileLimit)
-            Assert.Equal(0, Stored.CheckpointSpecifiedStepInterval)
+            Assert.Equal(100, Stored.CheckpointSpecifiedStepInterval)
             Assert.True(Stored.CheckpointWriteAtEndOfRun)
             Assert.Equal(ComponentData.CheckpointDiagFreq.Never, Stored.CheckpointCreateForFinalStepsOpt)
             Assert.Equal(2.5, Stored.CheckpointSpecifiedTime)

@@ -192,6 +192,13 @@ Public Class FourQuadTests
                          Assert.Equal(700, F.TRK_4QOP.Value)
                          Assert.Equal("700", F.TXT_4QOPTestVal.Text)
                      End Sub)
+        OpenModel(ModelFile("HighFlow.imp", "Fluid=1,Water (liquid),62.3", "Junction=1,2,A", "Junction=2,8,Pump", "Junction=3,2,B", "Pipe=1,1,2,4000,feet/sec,0",
+                            "Pipe=2,2,3,4000,feet/sec,0", "Pump=2,1780,1,gal/min,feet,1,800 170 60 40,1000 150 80 47.35,1400 115 68 59.79"))
+        WithPumpForm(Sub(F)
+                         F.OPT_TransMeth_SSOP.Checked = True
+                         Assert.Equal(800, F.TRK_4QOP.Value)
+                         Assert.Equal("800", F.TXT_4QOPTestVal.Text)
+                     End Sub, False)
     End Sub
 
     <Fact>
@@ -209,7 +216,7 @@ Public Class FourQuadTests
                          F.TXT_scaleMax.Text = "299.6"
                          F.BTN_ScaleOK.PerformClick()
                          Assert.False(F.FLY_GraphScale.IsPopupOpen)
-                         Assert.Equal(300, F.GRA_Head.AxisY.WholeRange.MaxValue)
+                         Assert.Equal(299.6, F.GRA_Head.AxisY.WholeRange.MaxValue, 4)
                          F.BTN_AdjustGraph.PerformClick()
                          F.BTN_ScaleAUTO.PerformClick()
                          Assert.Equal(183, F.GRA_Head.AxisY.WholeRange.MaxValue, 6)
