@@ -49,7 +49,7 @@ Partial Public Class FourQuadDataEntry_Form
                 OPT_RatioOf1.Checked = True
                 Call CommonControls.Change_ComboBox_ListIndex(CMB_Est_ImpellerDiamUnits, "inches", False, False, False)
             Else
-                RadioButton2.Checked = True
+                OPT_ImpellerTrimmed.Checked = True
                 TXT_Est_DiamMax.Text = CStr(.InertiaEstimate_ImpellerMax)
                 TXT_Est_DiamAct.Text = CStr(.InertiaEstimate_ImpellerActual)
                 Call CommonControls.Change_ComboBox_ListIndex(CMB_Est_ImpellerDiamUnits, .InertiaEstimate_ImpellerUnits, False, False, False)

@@ -68,7 +68,7 @@ Partial Class FourQuadDataEntry_Form
         Me.CMB_Est_NumStages = New System.Windows.Forms.ComboBox
         Me.FRM_Est_Impeller = New System.Windows.Forms.GroupBox
         Me.OPT_RatioOf1 = New System.Windows.Forms.RadioButton
-        Me.RadioButton2 = New System.Windows.Forms.RadioButton
+        Me.OPT_ImpellerTrimmed = New System.Windows.Forms.RadioButton
         Me.PNL_ImpellerRatio = New System.Windows.Forms.Panel
         Me.LBL_Est_DiamMax = New System.Windows.Forms.Label
         Me.TXT_Est_DiamMax = New System.Windows.Forms.TextBox
@@ -253,8 +253,8 @@ Partial Class FourQuadDataEntry_Form
         Me.FRM_Est_Impeller.Text = "Impeller"
         Me.OPT_RatioOf1.SetBounds(8, 18, 96, 22)
         Me.OPT_RatioOf1.Text = "Ratio of 1"
-        Me.RadioButton2.SetBounds(8, 44, 96, 22)
-        Me.RadioButton2.Text = "Trimmed"
+        Me.OPT_ImpellerTrimmed.SetBounds(8, 44, 96, 22)
+        Me.OPT_ImpellerTrimmed.Text = "Trimmed"
         Me.PNL_ImpellerRatio.SetBounds(106, 14, 296, 58)
         Me.LBL_Est_DiamMax.SetBounds(0, 6, 100, 18)
         Me.LBL_Est_DiamMax.Text = "Max. diameter"
@@ -264,7 +264,7 @@ Partial Class FourQuadDataEntry_Form
         Me.TXT_Est_DiamAct.SetBounds(104, 30, 70, 20)
         Me.CMB_Est_ImpellerDiamUnits.SetBounds(182, 16, 100, 21)
         Me.PNL_ImpellerRatio.Controls.AddRange(New System.Windows.Forms.Control() {Me.LBL_Est_DiamMax, Me.TXT_Est_DiamMax, Me.LBL_Est_DiamAct, Me.TXT_Est_DiamAct, Me.CMB_Est_ImpellerDiamUnits})
-        Me.FRM_Est_Impeller.Controls.AddRange(New System.Windows.Forms.Control() {Me.OPT_RatioOf1, Me.RadioButton2, Me.PNL_ImpellerRatio})
+        Me.FRM_Est_Impeller.Controls.AddRange(New System.Windows.Forms.Control() {Me.OPT_RatioOf1, Me.OPT_ImpellerTrimmed, Me.PNL_ImpellerRatio})
         Me.LBL_Ns.SetBounds(8, 230, 300, 18)
         Me.LBL_Ns_SuggestedSet.SetBounds(8, 256, 300, 18)
         Me.BTN_Est_Select.SetBounds(316, 252, 70, 26)
@@ -344,7 +344,7 @@ Partial Class FourQuadDataEntry_Form
         AddHandler Me.CMB_Est_NumStages.DropDownClosed, AddressOf CMB_Est_NumStages_DropDownClosed
         AddHandler Me.BTN_Est_Select.Click, AddressOf BTN_Est_Select_Click
         AddHandler Me.OPT_RatioOf1.CheckedChanged, AddressOf OPT_RatioOf1_CheckedChanged
-        AddHandler Me.RadioButton2.CheckedChanged, AddressOf RadioButton2_CheckedChanged
+        AddHandler Me.OPT_ImpellerTrimmed.CheckedChanged, AddressOf OPT_ImpellerTrimmed_CheckedChanged
         AddHandler Me.GRA_Head.Paint, AddressOf GRA_Head_Paint
         AddHandler Me.GRA_Power.Paint, AddressOf GRA_Power_Paint
         AddHandler Me.GRA_Efficiency.Paint, AddressOf GRA_Efficiency_Paint
@@ -419,7 +419,7 @@ Partial Class FourQuadDataEntry_Form
     Friend WithEvents CMB_Est_NumStages As System.Windows.Forms.ComboBox
     Friend WithEvents FRM_Est_Impeller As System.Windows.Forms.GroupBox
     Friend WithEvents OPT_RatioOf1 As System.Windows.Forms.RadioButton
-    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents OPT_ImpellerTrimmed As System.Windows.Forms.RadioButton
     Friend WithEvents PNL_ImpellerRatio As System.Windows.Forms.Panel
     Friend WithEvents LBL_Est_DiamMax As System.Windows.Forms.Label
     Friend WithEvents TXT_Est_DiamMax As System.Windows.Forms.TextBox

@@ -289,15 +289,15 @@ Partial Public Class FourQuadDataEntry_Form
     End Sub
 
     Private Sub DrawAllCompareGraphs()
-        Dim dcFlg As Single
+        Dim TextSize As Single
 
-        If PNL_4QData.IsExpanded Then dcFlg = 8 Else dcFlg = 12
+        If PNL_4QData.IsExpanded Then TextSize = 8 Else TextSize = 12
 
         ' The curves are drawn before the trackbar is placed, because placement reads the drawn
         ' axis ranges.
-        Draw4QCompareCurve(1, dcFlg)
-        Draw4QCompareCurve(2, dcFlg)
-        Draw4QCompareCurve(3, dcFlg)
+        Draw4QCompareCurve(1, TextSize)
+        Draw4QCompareCurve(2, TextSize)
+        Draw4QCompareCurve(3, TextSize)
 
         If OPT_TransMeth_SSOP.Checked Then
 
@@ -442,7 +442,7 @@ Partial Public Class FourQuadDataEntry_Form
         FRM_Est_Impeller.Width = 110
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub OPT_ImpellerTrimmed_CheckedChanged(sender As Object, e As EventArgs)
         PNL_ImpellerRatio.Visible = True
         FRM_Est_Impeller.Width = 409
     End Sub
