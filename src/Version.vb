@@ -927,28 +927,16 @@ BAILOUT1:
 
     Friend Function GetRand(ByVal Max As Integer) As Integer
         'returns a random number between 1 and Max, I think
-        Dim UpperBound As Integer
-        Dim Bound As Integer
-        Dim Random As Integer
-
-        UpperBound = Max
-        Bound = 1
         ' Rnd returns values from 0 up to but not including 1, so this gives 1 to Max. With Max 6,
         ' Rnd 0 gives 1 and Rnd 0.999 gives Int(6.994) = 6. A Max of 0 always gives 1.
-        Random = CInt(Int((UpperBound - Bound + 1) * Rnd() + Bound))
-        Return Random
+        Return CInt(Int(Max * Rnd() + 1))
 
     End Function
 
     Private Sub HideDemoMenus()
-        Dim TSMI As System.Windows.Forms.ToolStripMenuItem
-
         ' The ordering and demo-option menu entries are hidden in this edition.
-        TSMI = FORMMenus.tb_Help_HowtoOrder
-        TSMI.Visible = False
-
-        TSMI = FORMMenus.tb_Help_ChangeDemoOption
-        TSMI.Visible = False
+        FORMMenus.tb_Help_HowtoOrder.Visible = False
+        FORMMenus.tb_Help_ChangeDemoOption.Visible = False
 
     End Sub
 
