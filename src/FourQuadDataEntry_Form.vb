@@ -291,7 +291,7 @@ Partial Public Class FourQuadDataEntry_Form
     Private Sub DrawAllCompareGraphs()
         Dim TextSize As Single
 
-        If PNL_4QData.IsExpanded Then TextSize = 8 Else TextSize = 12
+        TextSize = GraphTextSize()
 
         ' The curves are drawn before the trackbar is placed, because placement reads the drawn
         ' axis ranges.
